@@ -54,6 +54,7 @@ Public Class Form1
         adaptiveBonus = 0
         lblScore.Text = "Score: 0"
         lblStreak.Text = "🔥 Streak: 0"
+        lblAdaptive.Text = "Adaptive Bonus: +0"
         timeLeft = 60
         questionStartTime = 60
         lblTimer.Text = "Time Left: 60"
@@ -122,6 +123,8 @@ Public Class Form1
         divCorrect = My.Settings.DivCorrect
 
         lblQuestion.Text = My.Settings.QuestionText
+        currentQuestionText = lblQuestion.Text
+        lblOperation.Text = New String() {"Addition", "Subtraction", "Multiplication", "Division"}(operationType)
 
         lblScore.Text = $"Score: {score}"
         lblStreak.Text = $"🔥 Streak: {streak}"
@@ -188,15 +191,17 @@ Public Class Form1
             If Not (customMin < customMax) Then
                 MessageBox.Show("Minimum must be less than Maximum")
                 chkCustomRange.Checked = False
+                customMin = 0
             Else
                 ' With a custom range, add/sub and mul/div share the same maximum plus the bonus.
-                ' If the range is invalid, the box is unchecked and both maxima keep their
-                ' previous values.
+                ' If the range is invalid, the box is unchecked, the minimum goes back to 0 and
+                ' both maxima keep their previous values.
                 addSubMax = customMax + bonus
                 mulDivMax = customMax + bonus
             End If
 
         Else
+            customMin = 0
             ' The bonus raises only the upper bound, e.g. Medium with bonus 4 gives addSubMax 24
             ' and mulDivMax 14.
             Select Case cmbDifficulty.SelectedItem.ToString()
@@ -565,11 +570,11 @@ Public Class Form1
     Private Sub AdjustAdaptiveDifficulty(isCorrect As Boolean)
         If dailyMode Then Exit Sub
         If isCorrect Then
-            ' The bonus rises by 2 at streaks 3, 6, 9 … and falls by 1 on each miss, never below
-            ' 0. Daily mode leaves it untouched.
+            ' The bonus rises by 2 at streaks 3, 6, 9 …, never above maxAdaptiveBonus, and falls
+            ' by 1 on each miss, never below 0. Daily mode leaves it untouched.
             If streak > 0 AndAlso streak Mod 3 = 0 Then
                 If adaptiveBonus < maxAdaptiveBonus Then
-                    adaptiveBonus += 2
+                    adaptiveBonus = Math.Min(adaptiveBonus + 2, maxAdaptiveBonus)
                     lblHint.Text = "⬆ Difficulty Increased!"
                 End If
             End If
