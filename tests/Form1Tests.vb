@@ -3,13 +3,14 @@ Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Drives Form1 as a person would. MathBeginning.My.Settings go to a folder of this run's own, emptied after
-''' each test, so no test reads or leaves the settings of another.
+''' Drives Form1 as a person would. The program's My.Settings go to a folder of this run's own,
+''' emptied after each test, so no test reads or leaves the settings of another.
 ''' </summary>
 Public Class Form1Tests
     Implements IDisposable
 
     Private Shared ReadOnly settingsDir As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+    Private Shared ReadOnly modes As String() = {"Addition Only", "Subtraction Only", "Multiplication Only", "Division Only"}
     Private form As Form1
 
     Shared Sub New()
@@ -128,7 +129,6 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub NewQuestionFollowsModeAndDifficulty()
-        Dim modes = {"Addition Only", "Subtraction Only", "Multiplication Only", "Division Only"}
         Dim signs = {"+", "-", "×", "÷"}
         Dim names = {"Addition", "Subtraction", "Multiplication", "Division"}
         For d = 0 To 2
@@ -240,7 +240,6 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub HintForEachOperation()
-        Dim modes = {"Addition Only", "Subtraction Only", "Multiplication Only", "Division Only"}
         Dim hints = {"number bonds", "counting backward", "repeated addition", "divisor fit"}
         For m = 0 To 3
             Ask(modes(m))
