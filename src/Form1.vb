@@ -324,6 +324,8 @@ Public Class Form1
     End Sub
 
     Private Sub btnCheck_Click(sender As Object, e As EventArgs) Handles btnCheck.Click
+        ' A question that has ended (right answer, last miss or time's up) is not checked again.
+        If questionCompleted Then Exit Sub
 
         Dim userAnswer As Integer
         If Integer.TryParse(txtAnswer.Text, userAnswer) Then
@@ -661,6 +663,7 @@ Public Class Form1
             lblResult.Text = "🎉 Daily Challenge" & vbCrLf & "Completed!"
             lblResult.ForeColor = Color.Blue
             tmrQuestion.Stop()
+            questionCompleted = True
             dailyMode = False
             lblTitle.Text = "Math Practice"
             dailyQuestions = New List(Of Question)()

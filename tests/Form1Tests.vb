@@ -104,6 +104,12 @@ Public Class Form1Tests
         Assert.Equal("🔥 1 in a row!", form.lblStreak.Text)
         Assert.Contains($"= {Answer()}", form.lblSteps.Text)
         Assert.EndsWith($"{form.lblQuestion.Text} → Correct 😊", form.lblHistory.Text)
+
+        ' Check and Enter again before New Question score nothing more.
+        Check(Answer().ToString())
+        Raise(form.txtAnswer, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal("Score: 1", form.lblScore.Text)
+        Assert.Equal(2, form.lblHistory.Text.Split({vbCrLf}, StringSplitOptions.None).Length)
     End Sub
 
     <Fact>
@@ -344,6 +350,8 @@ Public Class Form1Tests
         Next
 
         Assert.Equal("🎉 Daily Challenge" & vbCrLf & "Completed!", form.lblResult.Text)
+        Check(Answer().ToString())
+        Assert.Equal("Score: 9", form.lblScore.Text)
         Assert.Equal("Adaptive Bonus: 0", form.lblAdaptive.Text)
         Assert.True(form.cmbDifficulty.Enabled AndAlso form.chkCustomRange.Enabled)
         Assert.Equal("Math Practice", form.lblTitle.Text)
